@@ -311,10 +311,10 @@ Public Class GARVEVEL_APP
         Try
             If TextBox_INPUT.Text <> "" Then
                 temp_string_array = TextBox_INPUT.Lines
-                ' Each entry ends with vbNewLine, so the last element of Lines is empty and the
-                ' one before it is the line just completed. That line is what gets appended to
-                ' temp.log.
-                If temp_string_array(UBound(temp_string_array) - 1) <> "" Then
+                ' A line is completed when vbNewLine follows it: the last element of Lines is then
+                ' empty and the one before it is that line, which gets appended to temp.log. A
+                ' reply is appended before its vbNewLine, so it is logged once, on the second call.
+                If temp_string_array(UBound(temp_string_array)) = "" AndAlso temp_string_array(UBound(temp_string_array) - 1) <> "" Then
 
                     sw = My.Computer.FileSystem.OpenTextFileWriter(Directory.GetCurrentDirectory() & "\temp.log", True)
                     sw.WriteLine(temp_string_array(UBound(temp_string_array) - 1))
