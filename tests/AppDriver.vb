@@ -10,14 +10,16 @@ Friend Class AppDriver
     Implements IDisposable
 
     Public ReadOnly Form As GARVEVEL_APP
-    Public ReadOnly WorkFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Public ReadOnly DeviceFolder As String = Path.Combine(WorkFolder, "device")
+    Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Public ReadOnly WorkFolder As String = Path.Combine(Root, "work")
+    Public ReadOnly DeviceFolder As String = Path.Combine(Root, "device")
     ''' <summary>The text of each message box, in the order they were answered.</summary>
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Steps As New Queue(Of Func(Of Boolean))
     Private WithEvents StepTimer As New Timer With {.Interval = 20}
 
-    Sub New(Optional ByVal pressure As String = "101.325", Optional ByVal memory As String = "", Optional ByVal plugged As Boolean = True)
+    Sub New(Optional ByVal pressure As String = "101.325", Optional ByVal memory As String = "", Optional ByVal plugged As Boolean = True,
+            Optional ByVal beforeStart As Action(Of AppDriver) = Nothing)
         Directory.CreateDirectory(WorkFolder)
         Directory.SetCurrentDirectory(WorkFolder)
         If plugged Then
@@ -27,6 +29,7 @@ Friend Class AppDriver
         End If
         Environment.SetEnvironmentVariable("ALTIMETER_M", DeviceFolder)
         StepTimer.Start()
+        If beforeStart IsNot Nothing Then beforeStart(Me)
         Form = New GARVEVEL_APP
         Form.Show()
         WaitFor(Function() Form.Button_ALTIMETER_M.BackColor = If(plugged, Color.Green, Color.Brown))
@@ -75,6 +78,18 @@ Friend Class AppDriver
         Assert.True(condition(), "waited " & seconds & " s in vain")
     End Sub
 
+    ''' <summary>Opens a flight file through OPEN FILE, as a user does, then answers the dialogs that follow.</summary>
+    Sub OpenFile(ByVal lines As IEnumerable(Of String), ByVal ParamArray thenAnswers As String())
+        Dim fileName As String = Path.Combine(WorkFolder, "flight.txt")
+        File.WriteAllLines(fileName, lines)
+        Answer("OK")
+        Answer("Open", fileName)
+        For Each button As String In thenAnswers
+            Answer(button)
+        Next
+        Form.RadioButton_OPEN.Checked = True
+    End Sub
+
     Function LogLines() As String()
         Return File.ReadAllLines(Path.Combine(WorkFolder, "temp.log"))
     End Function
@@ -84,7 +99,7 @@ Friend Class AppDriver
         Form.Close()
         Application.DoEvents()
         Directory.SetCurrentDirectory(Path.GetTempPath())
-        Directory.Delete(WorkFolder, True)
+        Directory.Delete(Root, True)
     End Sub
 
 End Class
