@@ -17,17 +17,24 @@ Module HIDInterface
     Public Function ConnectToHID(ByVal targetForm As GARVEVEL_APP) As Boolean
         HostForm = targetForm
         HostWindow = New HIDWindow
-        HostWindow.CreateHandle(New CreateParams With {.Caption = "HID"})
         Return hidConnect(HostWindow.Handle.ToInt32)
     End Function
 
     Public Function DisconnectFromHID() As Boolean
         DisconnectFromHID = hidDisconnect()
-        HostWindow.DestroyHandle()
+        HostWindow.Dispose()
     End Function
 
+    ''' <summary>
+    ''' A hidden window of its own: a control that is never shown, since Mono's NativeWindow
+    ''' cannot destroy a window that is not a control's.
+    ''' </summary>
     Private Class HIDWindow
-        Inherits NativeWindow
+        Inherits Control
+
+        Public Sub New()
+            CreateHandle()
+        End Sub
 
         Protected Overrides Sub WndProc(ByRef m As Message)
             If m.Msg <> WM_HID_EVENT Then

@@ -55,6 +55,8 @@ Public Class FileTests
     <Fact>
     Public Sub ScreenshotSavesAJpegAndOpensTheFolder()
         Using app As New AppDriver()
+            ' Each new window opens further down the screen; the user moves this one fully onto it.
+            app.Form.Location = Point.Empty
             app.Form.Button_Image.PerformClick()
 
             ' Under Mono the backslash stays in the name, so the picture lands beside the folder.

@@ -19,4 +19,19 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CloseDisconnectsFromTheDriver()
+        Using app As New AppDriver()
+            Dim errors As New List(Of Exception)
+            Dim handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) errors.Add(e.Exception)
+            AddHandler Application.ThreadException, handler
+            app.Form.Close()
+            Application.DoEvents()
+            RemoveHandler Application.ThreadException, handler
+
+            Assert.Empty(errors)
+            Assert.True(app.Form.IsDisposed)
+        End Using
+    End Sub
+
 End Class
