@@ -192,17 +192,16 @@ Public Class DataPointCollection
     End Sub
 
     ''' <summary>
-    ''' Adds a point whose X value is a label and whose Y values are numbers or numeric text.
+    ''' Adds a point in order; its Y values are numbers or numeric text. The X value, a label, is not
+    ''' drawn.
     ''' </summary>
     Public Function AddXY(ByVal xValue As Object, ByVal ParamArray yValue As Object()) As Integer
-        Add(New DataPoint With {.AxisLabel = CStr(xValue),
-            .YValues = yValue.Select(Function(y) Convert.ToDouble(y, CultureInfo.InvariantCulture)).ToArray()})
+        Add(New DataPoint With {.YValues = yValue.Select(Function(y) Convert.ToDouble(y, CultureInfo.InvariantCulture)).ToArray()})
         Return Count - 1
     End Function
 End Class
 
 Public Class DataPoint
-    Public Property AxisLabel As String
     Public Property YValues As Double()
     Public Property BorderWidth As Integer = 1
     Public Property Color As Color = Color.Blue
