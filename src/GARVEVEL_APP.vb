@@ -453,9 +453,13 @@ Public Class GARVEVEL_APP
 
                 hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
-                ' Each command gets one reply report. This wait ends only when PortDataReceived
-                ' sees a report while read_bt is True, so read_bt must be True before the write.
+                ' Each command gets one reply report. This wait ends when PortDataReceived sees a
+                ' report while read_bt is True, so read_bt must be True before the write. STOP,
+                ' unplugging or leaving REAL TIME (the text back to "RUN") ends the run instead.
                 Do While DataReceived = False
+                    If Button_RUN.Text <> "STOP" Then
+                        Exit Sub
+                    End If
                     Application.DoEvents()
                 Loop
 
@@ -481,6 +485,9 @@ Public Class GARVEVEL_APP
                         hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                         Do While DataReceived = False
+                            If Button_RUN.Text <> "STOP" Then
+                                Exit Sub
+                            End If
                             Application.DoEvents()
                         Loop
 
@@ -535,6 +542,9 @@ Public Class GARVEVEL_APP
                         hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                         Do While DataReceived = False
+                            If Button_RUN.Text <> "STOP" Then
+                                Exit Sub
+                            End If
                             Application.DoEvents()
                         Loop
 
@@ -812,6 +822,11 @@ Public Class GARVEVEL_APP
                     hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                     Do While DataReceived = False
+                        ' An unplugged device sends no reply, so the command ends there.
+                        If Button_ALTIMETER_M.BackColor <> Color.Green Then
+                            RadioButton1.Checked = True
+                            Exit Sub
+                        End If
                         Application.DoEvents()
                     Loop
 
@@ -891,6 +906,11 @@ Public Class GARVEVEL_APP
                     hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                     Do While DataReceived = False
+                        ' An unplugged device sends no reply, so the command ends there.
+                        If Button_ALTIMETER_M.BackColor <> Color.Green Then
+                            RadioButton1.Checked = True
+                            Exit Sub
+                        End If
                         Application.DoEvents()
                     Loop
                     DataReceived = False
@@ -912,6 +932,10 @@ Public Class GARVEVEL_APP
                         hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                         Do While DataReceived = False
+                            If Button_ALTIMETER_M.BackColor <> Color.Green Then
+                                RadioButton1.Checked = True
+                                Exit Sub
+                            End If
                             Application.DoEvents()
                         Loop
                         DataReceived = False
@@ -940,6 +964,11 @@ Public Class GARVEVEL_APP
                     hidWriteEx(VendorID1, ProductID1, BufferOut(0))
 
                     Do While DataReceived = False
+                        ' An unplugged device sends no reply, so the command ends there.
+                        If Button_ALTIMETER_M.BackColor <> Color.Green Then
+                            RadioButton1.Checked = True
+                            Exit Sub
+                        End If
                         Application.DoEvents()
                     Loop
 

@@ -45,6 +45,28 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub UnpluggingEndsADownloadThatWaitsForAReply()
+        Using app As New AppDriver(memory:=String.Join(vbLf, Enumerable.Range(1, 300).Select(Function(n) n & ";0.000;0.00;101.325;")))
+            Dim unplugged As String = Path.Combine(app.Root, "unplugged")
+            Dim unpluggedAt As Date = Date.MaxValue
+            app.Answer("OK")
+            app.AfterThat(Function() app.Form.TextBox_INPUT.Lines.Length > 20, Sub()
+                                                                                  Directory.Move(app.DeviceFolder, unplugged)
+                                                                                  unpluggedAt = Now
+                                                                              End Sub)
+            ' A download still waiting 5 s later gets the device back and a reply, so that it ends.
+            app.AfterThat(Function() Now > unpluggedAt.AddSeconds(5), Sub()
+                                                                          Directory.Move(unplugged, app.DeviceFolder)
+                                                                          app.Form.OnRead(1)
+                                                                      End Sub)
+            app.Form.RadioButton_DOWNLOAD_MEMORY.Checked = True
+
+            Assert.Equal("'S: 18", LogBox(app).Last())
+            Assert.True(app.Form.RadioButton1.Checked)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FormatErasesTheMemoryAndTellsSo()
         Using app As New AppDriver(memory:="1;0.000;0.00;101.325;")
             app.Answer("OK")
