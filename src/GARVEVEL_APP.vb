@@ -843,6 +843,8 @@ Public Class GARVEVEL_APP
 
                     Cursor.Current = Cursors.Default
 
+                    RadioButton1.Checked = True
+
                 End If
 
 
@@ -943,8 +945,9 @@ Public Class GARVEVEL_APP
                         d = d + 1
 
                         ' A reply starting with "255" ends the download at once. Command 1 and the
-                        ' read_bt reset below do not run on this path, and DL MEM stays selected.
+                        ' read_bt reset below do not run on this path.
                         If Microsoft.VisualBasic.Left(line, 3) = "255" Then
+                            RadioButton1.Checked = True
                             Exit Sub
                         End If
 
@@ -980,6 +983,8 @@ Public Class GARVEVEL_APP
                     DataReceived = False
 
                     read_bt = False
+
+                    RadioButton1.Checked = True
 
                 End If
             Else
