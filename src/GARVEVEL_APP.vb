@@ -612,10 +612,15 @@ Public Class GARVEVEL_APP
     ''' <summary>
     ''' Ymin and Ymax drive all three charts together. A typed minimum is applied only when it is
     ''' below the maximum in effect, whether typed or from the data. With a box empty, the data
-    ''' limit with 2 units of margin is used. Text that Double.Parse cannot read, such as a lone
-    ''' "-", throws.
+    ''' limit with 2 units of margin is used. Text that Double.Parse cannot read yet, such as a
+    ''' lone "-" on the way to "-5", leaves the axes as they are.
     ''' </summary>
     Private Sub TextBox_Ymin_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin.TextChanged
+
+        Dim typed As Double
+        If (TextBox_Ymin.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymin.Text, typed)) OrElse (TextBox_Ymax.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymax.Text, typed)) Then
+            Exit Sub
+        End If
 
 
         'All ALT
@@ -705,6 +710,11 @@ Public Class GARVEVEL_APP
     ''' otherwise the data maximum plus 2.
     ''' </summary>
     Private Sub TextBox_Ymax_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax.TextChanged
+
+        Dim typed As Double
+        If (TextBox_Ymin.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymin.Text, typed)) OrElse (TextBox_Ymax.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymax.Text, typed)) Then
+            Exit Sub
+        End If
 
 
         'All ALT

@@ -91,6 +91,11 @@ Public Class PlotTests
             app.Form.TextBox_Ymin.Text = "10"
             app.Form.TextBox_Ymax.Text = "50"
             Assert.All(axes, Sub(a) Assert.Equal({10.0, 50.0}, {a.Minimum, a.Maximum}))
+            ' Typing "-5": the lone "-" leaves the axes as they are.
+            app.Form.TextBox_Ymin.Text = "-"
+            Assert.All(axes, Sub(a) Assert.Equal(10.0, a.Minimum))
+            app.Form.TextBox_Ymin.Text = "-5"
+            Assert.All(axes, Sub(a) Assert.Equal(-5.0, a.Minimum))
 
             app.Form.TextBox_Ymax.Text = ""
             app.Form.TextBox_Ymin.Text = ""
