@@ -1430,6 +1430,7 @@ Public Class GARVEVEL_APP
         Next
 
         'FILL dt_vel USING dt_alt 
+        dt_vel.Clear()
         dt_vel.Rows.Add(New Object() {dt_alt.Rows(0)(0), 0})
 
         ' These blocks read dt_alt rows 0 to 5 and the last six rows, so plotting needs at least
@@ -1555,8 +1556,8 @@ Public Class GARVEVEL_APP
         ' start_alt+2 gives 5 m/sec at start_alt+1.
         dt_vel.Rows(start_alt + 0)(10) = 0
         dt_vel.Rows(start_alt + 1)(10) = (dt_vel.Rows(start_alt + 0)(10) + dt_vel.Rows(start_alt + 2)(10)) / 2
-        dt_vel.Rows(end_alt - 1)(10) = (dt_vel.Rows(end_alt - 0)(10) + dt_vel.Rows(end_alt - 2)(10)) / 2
         dt_vel.Rows(end_alt - 0)(10) = 0
+        dt_vel.Rows(end_alt - 1)(10) = (dt_vel.Rows(end_alt - 0)(10) + dt_vel.Rows(end_alt - 2)(10)) / 2
 
 
         '-------------------FIND VEL_POSITION------------------------------

@@ -57,11 +57,14 @@ Public Class PlotTests
     Public Sub TypedXminAndXmaxReplaceTheDetectedRecords()
         Using app As New AppDriver()
             app.OpenFile(Records(Flight()))
+            app.Form.Button_PLOT.PerformClick()
+            ' Plotted again with a smaller window, the speeds are those of that window alone.
             app.Form.TextBox_Xmin.Text = "10"
             app.Form.TextBox_Xmax.Text = "200"
             app.Form.Button_PLOT.PerformClick()
 
-            Assert.Equal({"Xsp=10", "Xep=200"}, Results(app).Take(2))
+            Assert.Equal({"Xsp=10", "Xep=200", "ALmax=100 m", "Tasc=2.78 sec", "Tdes=1.98 sec",
+                          "Vasc=36 m/sec", "Vdes=51 m/sec", "Vmas=40 m/sec", "Vmde=20 m/sec", "ALvma=95 m"}, Results(app))
             Assert.Equal(191, app.Form.Chart_ALT.Series("ALT").Points.Count)
         End Using
     End Sub
