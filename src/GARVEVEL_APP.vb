@@ -887,6 +887,8 @@ Public Class GARVEVEL_APP
         gr.CopyFromScreen(Me.Location.X, Me.Location.Y, 0, 0, Me.Size, CopyPixelOperation.SourceCopy)
 
         bm.Save(Directory.GetCurrentDirectory() & "\ALTIMETER_M_" & DateAndTime.Now.Year & "_" & DateAndTime.Now.Month & "_" & DateAndTime.Now.Day & "_" & DateAndTime.Now.Hour & "_" & DateAndTime.Now.Minute & "_" & DateAndTime.Now.Second & ".jpg", Imaging.ImageFormat.Jpeg)
+        gr.Dispose()
+        bm.Dispose()
 
 
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
@@ -1105,6 +1107,10 @@ Public Class GARVEVEL_APP
 
                     My.Computer.FileSystem.WriteAllText(saveFileDialog1.FileName, SaveString, False)
 
+                Else
+                    RadioButton1.Checked = True
+
+                    Exit Sub
                 End If
 
                 'END SAVE FILE ---------------------------------------------------
@@ -1155,50 +1161,50 @@ Public Class GARVEVEL_APP
 
                     If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-                        Dim sr As StreamReader = New StreamReader(OpenFileDialog1.FileName)
+                        Using sr As StreamReader = New StreamReader(OpenFileDialog1.FileName)
 
-                        ' Seeded with an apostrophe line so the loop starts with a read instead of
-                        ' parsing the seed.
-                        line = "''''"
+                            ' Seeded with an apostrophe line so the loop starts with a read instead of
+                            ' parsing the seed.
+                            line = "''''"
 
-                        ' ReadLine returns Nothing at end of file, and Visual Basic compares
-                        ' Nothing equal to "". The loop therefore ends at end of file or at the
-                        ' first blank line.
-                        Do While line <> ""
+                            ' ReadLine returns Nothing at end of file, and Visual Basic compares
+                            ' Nothing equal to "". The loop therefore ends at end of file or at the
+                            ' first blank line.
+                            Do While line <> ""
 
-                            Application.DoEvents()
+                                Application.DoEvents()
 
-                            If Microsoft.VisualBasic.Left(line, 1) = "'" Then
+                                If Microsoft.VisualBasic.Left(line, 1) = "'" Then
 
-                                line = sr.ReadLine()
+                                    line = sr.ReadLine()
 
-                            Else
+                                Else
 
-                                ' This restores the "'R: D;" form used for device data, so a file
-                                ' opened here can be saved again.
-                                TextBox_INPUT.AppendText("'R: D;" & line & vbNewLine)
+                                    ' This restores the "'R: D;" form used for device data, so a file
+                                    ' opened here can be saved again.
+                                    TextBox_INPUT.AppendText("'R: D;" & line & vbNewLine)
 
-                                '"CH0;CH1;CH2;CH3;"
+                                    '"CH0;CH1;CH2;CH3;"
 
-                                CH = line.Split(StringSeparators, StringSplitOptions.None)
+                                    CH = line.Split(StringSeparators, StringSplitOptions.None)
 
-                                ' Split keeps empty fields. CH(1) is the time, CH(2) altitude and
-                                ' CH(3) pressure. A line with fewer than four fields throws; the
-                                ' catch shows the error, and rows read before it stay in the
-                                ' tables.
-                                dt_alt.Rows.Add(New Object() {CH(1), CH(2)})
+                                    ' Split keeps empty fields. CH(1) is the time, CH(2) altitude and
+                                    ' CH(3) pressure. A line with fewer than four fields throws; the
+                                    ' catch shows the error, and rows read before it stay in the
+                                    ' tables.
+                                    dt_alt.Rows.Add(New Object() {CH(1), CH(2)})
 
-                                dt_pre.Rows.Add(New Object() {CH(1), CH(3)})
-
-
-                                line = sr.ReadLine()
-
-                            End If
+                                    dt_pre.Rows.Add(New Object() {CH(1), CH(3)})
 
 
-                        Loop
+                                    line = sr.ReadLine()
 
-                        sr.Close()
+                                End If
+
+
+                            Loop
+
+                        End Using
 
 
                     End If
