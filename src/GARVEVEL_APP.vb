@@ -1397,6 +1397,7 @@ Public Class GARVEVEL_APP
 
         ' The altitude limits are recomputed over the flight window only, so points outside it do
         ' not widen the axis.
+        Dim typed As Double
         For i = start_alt To end_alt
 
             'SET ALT LIMITS
@@ -1408,15 +1409,16 @@ Public Class GARVEVEL_APP
             End If
 
             'SET ALT CHART LIMITS AND PLOT ALT
-            If TextBox_Ymin.Text <> "" Then
+            If Double.TryParse(TextBox_Ymin.Text, typed) Then
                 ' Limits are reset on every row, so after the loop they cover the whole range. A
-                ' typed Ymin or Ymax overrides the data limit.
+                ' typed Ymin or Ymax overrides the data limit; one that is not a number yet, such
+                ' as a lone "-", does not.
                 Chart_ALT.ChartAreas("ALT").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
             Else
                 Chart_ALT.ChartAreas("ALT").AxisY.Minimum = alt_min - 2
             End If
 
-            If TextBox_Ymax.Text <> "" Then
+            If Double.TryParse(TextBox_Ymax.Text, typed) Then
                 Chart_ALT.ChartAreas("ALT").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
             Else
                 Chart_ALT.ChartAreas("ALT").AxisY.Maximum = alt_max + 2
@@ -1619,13 +1621,13 @@ Public Class GARVEVEL_APP
                 vel_min = Double.Parse(dt_vel.Rows(i)(10))
             End If
 
-            If TextBox_Ymin.Text <> "" Then
+            If Double.TryParse(TextBox_Ymin.Text, typed) Then
                 Chart_VEL.ChartAreas("VEL").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
             Else
                 Chart_VEL.ChartAreas("VEL").AxisY.Minimum = vel_min - 2
             End If
 
-            If TextBox_Ymax.Text <> "" Then
+            If Double.TryParse(TextBox_Ymax.Text, typed) Then
                 Chart_VEL.ChartAreas("VEL").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
             Else
                 Chart_VEL.ChartAreas("VEL").AxisY.Maximum = vel_max + 2
@@ -1653,13 +1655,13 @@ Public Class GARVEVEL_APP
 
 
             'SET PRE CHART LIMITS AND PLOT PRE
-            If TextBox_Ymin.Text <> "" Then
+            If Double.TryParse(TextBox_Ymin.Text, typed) Then
                 Chart_PRE.ChartAreas("PRE").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
             Else
                 Chart_PRE.ChartAreas("PRE").AxisY.Minimum = pre_min - 2
             End If
 
-            If TextBox_Ymax.Text <> "" Then
+            If Double.TryParse(TextBox_Ymax.Text, typed) Then
                 Chart_PRE.ChartAreas("PRE").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
             Else
                 Chart_PRE.ChartAreas("PRE").AxisY.Maximum = pre_max + 2

@@ -97,6 +97,9 @@ Public Class PlotTests
             ' Typing "-5": the lone "-" leaves the axes as they are.
             app.Form.TextBox_Ymin.Text = "-"
             Assert.All(axes, Sub(a) Assert.Equal(10.0, a.Minimum))
+            ' PLOT meanwhile takes the data limit.
+            app.Form.Button_PLOT.PerformClick()
+            Assert.Equal(-2.0, axes(0).Minimum)
             app.Form.TextBox_Ymin.Text = "-5"
             Assert.All(axes, Sub(a) Assert.Equal(-5.0, a.Minimum))
 
