@@ -109,7 +109,7 @@ Public Class GARVEVEL_APP
     Dim vel_max As Double
 
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GARVEVEL_APP_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Application is alowed only once
         objMutex = New Threading.Mutex(False, "MyApplicationName")
@@ -193,7 +193,7 @@ Public Class GARVEVEL_APP
 
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub GARVEVEL_APP_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         DisconnectFromHID()
         objMutex.Close()
         objMutex = Nothing
@@ -615,7 +615,7 @@ Public Class GARVEVEL_APP
     ''' limit with 2 units of margin is used. Text that Double.Parse cannot read yet, such as a
     ''' lone "-" on the way to "-5", leaves the axes as they are.
     ''' </summary>
-    Private Sub TextBox_Ymin_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin.TextChanged
+    Private Sub TextBox_Ymin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin.TextChanged
 
         Dim typed As Double
         If (TextBox_Ymin.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymin.Text, typed)) OrElse (TextBox_Ymax.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymax.Text, typed)) Then
@@ -709,7 +709,7 @@ Public Class GARVEVEL_APP
     ''' Mirror of the Ymin handler: a typed maximum is applied only above the minimum in effect,
     ''' otherwise the data maximum plus 2.
     ''' </summary>
-    Private Sub TextBox_Ymax_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax.TextChanged
+    Private Sub TextBox_Ymax_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax.TextChanged
 
         Dim typed As Double
         If (TextBox_Ymin.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymin.Text, typed)) OrElse (TextBox_Ymax.Text <> "" AndAlso Not Double.TryParse(TextBox_Ymax.Text, typed)) Then
@@ -879,7 +879,7 @@ Public Class GARVEVEL_APP
     ''' CopyFromScreen copies the screen area under the form, so any window on top is captured as
     ''' well. Date parts in the file name are not zero padded, so names do not sort in time order.
     ''' </summary>
-    Private Sub Button_IMG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Image.Click
+    Private Sub Button_Image_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Image.Click
 
 
         Dim bm As New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
@@ -1227,7 +1227,7 @@ Public Class GARVEVEL_APP
 
 
     'LOAD ALT PRE and VEL
-    Private Sub Button_PLOT_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PLOT.Click
+    Private Sub Button_PLOT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PLOT.Click
 
 
         'LOAD MEMORY CHARTS ALT PRE and VEL
