@@ -3,9 +3,9 @@ Imports System.IO
 Public Class GARVEVEL_APP
 
 
-    Const VendorID1 As Integer = 6017
-    Const ProductID1 As Integer = 2025
-    Dim pHandle1 As Integer
+    Const VendorID As Integer = 6017
+    Const ProductID As Integer = 2025
+    Dim pHandle As Integer
 
     Dim objMutex As System.Threading.Mutex
 
@@ -201,12 +201,12 @@ Public Class GARVEVEL_APP
 
 
     ' Device Connected
-    Sub OnPlugged(ByVal pHandle1 As Integer)
+    Sub OnPlugged(ByVal pHandle As Integer)
 
         BufferIn(0) = 0
         ' Other HID devices raise the same events; only the matching vendor and product IDs change
         ' the status button.
-        If (hidGetVendorID(pHandle1) = VendorID1 And hidGetProductID(pHandle1) = ProductID1) Then
+        If (hidGetVendorID(pHandle) = VendorID And hidGetProductID(pHandle) = ProductID) Then
 
             ' The green back colour is the connection flag. RUN, FORMAT MEM and DL MEM test it
             ' before sending anything.
@@ -216,10 +216,10 @@ Public Class GARVEVEL_APP
     End Sub
 
     ' Device Disconnected
-    Sub OnUnplugged(ByVal pHandle1 As Integer)
-        If (hidGetVendorID(pHandle1) = VendorID1 And hidGetProductID(pHandle1) = ProductID1) Then
+    Sub OnUnplugged(ByVal pHandle As Integer)
+        If (hidGetVendorID(pHandle) = VendorID And hidGetProductID(pHandle) = ProductID) Then
 
-            hidSetReadNotify(hidGetHandle(VendorID1, ProductID1), False)
+            hidSetReadNotify(hidGetHandle(VendorID, ProductID), False)
 
             Button_ALTIMETER_M.BackColor = Color.Brown
             Button_ALTIMETER_M.Text = "ALTIMETER M USB NOT CONNECTED"
@@ -229,16 +229,16 @@ Public Class GARVEVEL_APP
     End Sub
     ' Arrival/Removal of device - Another device was connected/disconnected
     Sub OnChanged()
-        pHandle1 = hidGetHandle(VendorID1, ProductID1)
+        pHandle = hidGetHandle(VendorID, ProductID)
 
         ' Read notification is switched back on for the altimeter handle after any device arrival
         ' or removal.
-        hidSetReadNotify(hidGetHandle(VendorID1, ProductID1), True)
+        hidSetReadNotify(hidGetHandle(VendorID, ProductID), True)
 
     End Sub
 
-    Sub OnRead(ByVal pHandle1 As Integer)
-        If hidRead(pHandle1, BufferIn(0)) Then
+    Sub OnRead(ByVal pHandle As Integer)
+        If hidRead(pHandle, BufferIn(0)) Then
             PassBuffer()
         End If
         PortDataReceived()
@@ -451,7 +451,7 @@ Public Class GARVEVEL_APP
 
                 TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                 ' Each command gets one reply report. This wait ends when PortDataReceived sees a
                 ' report while read_bt is True, so read_bt must be True before the write. STOP,
@@ -482,7 +482,7 @@ Public Class GARVEVEL_APP
 
                         TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                        hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                        hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                         Do While DataReceived = False
                             If Button_RUN.Text <> "STOP" Then
@@ -539,7 +539,7 @@ Public Class GARVEVEL_APP
                         TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
 
-                        hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                        hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                         Do While DataReceived = False
                             If Button_RUN.Text <> "STOP" Then
@@ -829,7 +829,7 @@ Public Class GARVEVEL_APP
 
                     TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                    hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                    hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                     Do While DataReceived = False
                         ' An unplugged device sends no reply, so the command ends there.
@@ -917,7 +917,7 @@ Public Class GARVEVEL_APP
 
                     TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                    hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                    hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                     Do While DataReceived = False
                         ' An unplugged device sends no reply, so the command ends there.
@@ -943,7 +943,7 @@ Public Class GARVEVEL_APP
 
                         TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                        hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                        hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                         Do While DataReceived = False
                             If Button_ALTIMETER_M.BackColor <> Color.Green Then
@@ -976,7 +976,7 @@ Public Class GARVEVEL_APP
 
                     TextBox_INPUT.AppendText("'S: " & BufferOut(1) & vbNewLine)
 
-                    hidWriteEx(VendorID1, ProductID1, BufferOut(0))
+                    hidWriteEx(VendorID, ProductID, BufferOut(0))
 
                     Do While DataReceived = False
                         ' An unplugged device sends no reply, so the command ends there.
