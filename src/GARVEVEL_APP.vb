@@ -22,7 +22,7 @@ Public Class GARVEVEL_APP
     ''' Shared loop counter; PassBuffer also writes it.
     ''' </summary>
     Dim i As Integer
-    Dim d As Double
+    Dim records_requested As Double
 
     ''' <summary>
     ''' Holds the last device reply, and while a file is being opened, the current file line. The
@@ -933,10 +933,10 @@ Public Class GARVEVEL_APP
 
                     'TX SPECIAL COMMAND 18
 
-                    d = 0
+                    records_requested = 0
                     ' Up to 8190 requests of command 18 are sent, one reply each. Every reply goes
                     ' into the log box and temp.log.
-                    Do While d <> 8190
+                    Do While records_requested <> 8190
 
                         BufferOut(0) = 0
                         BufferOut(1) = 18
@@ -954,7 +954,7 @@ Public Class GARVEVEL_APP
                         Loop
                         DataReceived = False
 
-                        d = d + 1
+                        records_requested = records_requested + 1
 
                         ' A reply starting with "255" ends the download at once. Command 1 and the
                         ' read_bt reset below do not run on this path.
