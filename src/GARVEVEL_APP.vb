@@ -34,9 +34,6 @@ Public Class GARVEVEL_APP
 
     Dim DataReceived As Boolean
 
-    Dim mask As Byte
-    Dim bytes() As Byte
-
 
     Dim SaveString As String
 
@@ -51,7 +48,6 @@ Public Class GARVEVEL_APP
     Dim infoReader As FileInfo
     Dim megabytes As Double
 
-    Dim temp_uint As UInt32
 
     Dim StringSeparators As String() = {";"}
 
