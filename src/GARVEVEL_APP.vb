@@ -279,7 +279,7 @@ Public Class GARVEVEL_APP
         ' MB limit.
         megabytes = Math.Round((infoReader.Length / 1024.0) / 1024.0, 2)
         If megabytes > 2 Then
-            If MsgBox("LOG FILE IS " & megabytes & "MB, CLEAR LOG FILE?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), _
+            If MsgBox("LOG FILE IS " & megabytes & "MB, CLEAR LOG FILE?", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, _
                        "MESSAGE") = MsgBoxResult.Cancel Then
 
                 Exit Sub
@@ -331,7 +331,7 @@ Public Class GARVEVEL_APP
 
     Private Sub Button_CLEAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_CLEAR.Click
 
-        If MsgBox("CLEAR LOG?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), _
+        If MsgBox("CLEAR LOG?", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, _
                    "MESSAGE") = MsgBoxResult.Ok Then
 
             TextBox_INPUT.Clear()
@@ -808,7 +808,7 @@ Public Class GARVEVEL_APP
         If Button_ALTIMETER_M.BackColor = Color.Green Then
             If RadioButton_FORMAT_MEMORY.Checked = True Then
 
-                If MsgBox("FORMAT MEMORY - ARE YOU SURE", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "ATTENTION") = MsgBoxResult.Cancel Then
+                If MsgBox("FORMAT MEMORY - ARE YOU SURE", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, "ATTENTION") = MsgBoxResult.Cancel Then
                     RadioButton1.Checked = True
 
                     Exit Sub
@@ -895,7 +895,7 @@ Public Class GARVEVEL_APP
         If RadioButton_DOWNLOAD_MEMORY.Checked = True Then
 
             If Button_ALTIMETER_M.BackColor = Color.Green Then
-                If MsgBox("DOWNLOAD MEMORY", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), _
+                If MsgBox("DOWNLOAD MEMORY", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, _
                             "MESSAGE") = MsgBoxResult.Cancel Then
                     RadioButton1.Checked = True
 
@@ -1022,7 +1022,7 @@ Public Class GARVEVEL_APP
     Private Sub RadioButton_SAVE_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_SAVE.CheckedChanged
 
         If RadioButton_SAVE.Checked = True Then
-            If MsgBox("SAVE FLIGHT DATA TO FILE", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), _
+            If MsgBox("SAVE FLIGHT DATA TO FILE", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, _
                       "MESSAGE") = MsgBoxResult.Cancel Then
                 RadioButton1.Checked = True
 
@@ -1135,7 +1135,7 @@ Public Class GARVEVEL_APP
     Private Sub RadioButton_OPEN_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_OPEN.CheckedChanged
 
         If RadioButton_OPEN.Checked = True Then
-            If MsgBox("DATA IN LOG BOX WILL BE LOST", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), _
+            If MsgBox("DATA IN LOG BOX WILL BE LOST", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, _
                       "MESSAGE") = MsgBoxResult.Cancel Then
                 RadioButton1.Checked = True
 
@@ -1427,7 +1427,7 @@ Public Class GARVEVEL_APP
             time_stamp = Math.Round((Double.Parse(dt_alt.Rows(i)(0))) - (start_alt * 0.025), 3)
 
 
-            Chart_ALT.Series("ALT").Points.AddXY(time_stamp.ToString, New Object() {(Double.Parse(dt_alt.Rows(i)(1)))})
+            Chart_ALT.Series("ALT").Points.AddXY(time_stamp.ToString, Double.Parse(dt_alt.Rows(i)(1)))
 
 
             Chart_ALT.Series("ALT").ToolTip = "#AXISLABEL sec : #VALY m"
@@ -1632,7 +1632,7 @@ Public Class GARVEVEL_APP
 
             time_stamp = Math.Round((Double.Parse(dt_vel.Rows(i)(0))) - (start_vel * 0.025), 3)
 
-            Chart_VEL.Series("VEL").Points.AddXY(time_stamp.ToString, New Object() {(Double.Parse(dt_vel.Rows(i)(10)))})
+            Chart_VEL.Series("VEL").Points.AddXY(time_stamp.ToString, Double.Parse(dt_vel.Rows(i)(10)))
 
 
             Chart_VEL.Series("VEL").ToolTip = "#AXISLABEL sec : #VALY m/sec"
@@ -1667,7 +1667,7 @@ Public Class GARVEVEL_APP
             time_stamp = Math.Round((Double.Parse(dt_pre.Rows(i)(0))) - (start_pre * 0.025), 3)
 
 
-            Chart_PRE.Series("PRE").Points.AddXY(time_stamp.ToString, New Object() {(Double.Parse(dt_pre.Rows(i)(1)))})
+            Chart_PRE.Series("PRE").Points.AddXY(time_stamp.ToString, Double.Parse(dt_pre.Rows(i)(1)))
 
 
             Chart_PRE.Series("PRE").ToolTip = "#AXISLABEL sec : #VALY KPa"
