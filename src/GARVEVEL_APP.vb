@@ -1409,13 +1409,13 @@ Public Class GARVEVEL_APP
                 ' Limits are reset on every row, so after the loop they cover the whole range. A
                 ' typed Ymin or Ymax overrides the data limit; one that is not a number yet, such
                 ' as a lone "-", does not.
-                Chart_ALT.ChartAreas("ALT").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
+                Chart_ALT.ChartAreas("ALT").AxisY.Minimum = typed
             Else
                 Chart_ALT.ChartAreas("ALT").AxisY.Minimum = alt_min - 2
             End If
 
             If Double.TryParse(TextBox_Ymax.Text, typed) Then
-                Chart_ALT.ChartAreas("ALT").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
+                Chart_ALT.ChartAreas("ALT").AxisY.Maximum = typed
             Else
                 Chart_ALT.ChartAreas("ALT").AxisY.Maximum = alt_max + 2
             End If
@@ -1618,13 +1618,13 @@ Public Class GARVEVEL_APP
             End If
 
             If Double.TryParse(TextBox_Ymin.Text, typed) Then
-                Chart_VEL.ChartAreas("VEL").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
+                Chart_VEL.ChartAreas("VEL").AxisY.Minimum = typed
             Else
                 Chart_VEL.ChartAreas("VEL").AxisY.Minimum = vel_min - 2
             End If
 
             If Double.TryParse(TextBox_Ymax.Text, typed) Then
-                Chart_VEL.ChartAreas("VEL").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
+                Chart_VEL.ChartAreas("VEL").AxisY.Maximum = typed
             Else
                 Chart_VEL.ChartAreas("VEL").AxisY.Maximum = vel_max + 2
             End If
@@ -1652,13 +1652,13 @@ Public Class GARVEVEL_APP
 
             'SET PRE CHART LIMITS AND PLOT PRE
             If Double.TryParse(TextBox_Ymin.Text, typed) Then
-                Chart_PRE.ChartAreas("PRE").AxisY.Minimum = Double.Parse(TextBox_Ymin.Text)
+                Chart_PRE.ChartAreas("PRE").AxisY.Minimum = typed
             Else
                 Chart_PRE.ChartAreas("PRE").AxisY.Minimum = pre_min - 2
             End If
 
             If Double.TryParse(TextBox_Ymax.Text, typed) Then
-                Chart_PRE.ChartAreas("PRE").AxisY.Maximum = Double.Parse(TextBox_Ymax.Text)
+                Chart_PRE.ChartAreas("PRE").AxisY.Maximum = typed
             Else
                 Chart_PRE.ChartAreas("PRE").AxisY.Maximum = pre_max + 2
             End If
